@@ -14,7 +14,7 @@ Public Class welcome
         Button4.Visible = False
         Dim sr As System.IO.StreamReader
         Dim str As String
-        Dim fileName As String = Application.StartupPath & ".\Settings\licence.txt"
+        Dim fileName As String = Application.StartupPath & "\Settings\licence.txt"
 
         sr = File.OpenText(fileName)
         While sr.Peek() <> -1
@@ -27,6 +27,7 @@ Public Class welcome
                 Button3.Visible = False
                 Label2.Text = "You are registered with Licenced Version."
                 Label3.Text = "Click on 'Continue' to Proceed"
+                sr.Close()
                 Exit Sub
 
             End If
@@ -42,7 +43,7 @@ Public Class welcome
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim sr As System.IO.StreamReader
         Dim str As String
-        Dim fileName As String = Application.StartupPath & ".\Settings\wizard.txt"
+        Dim fileName As String = Application.StartupPath & "\Settings\wizard.txt"
         sr = File.OpenText(fileName)
         While sr.Peek() <> -1
             str = sr.ReadLine
@@ -62,7 +63,7 @@ Public Class welcome
 
         Dim sr1 As System.IO.StreamReader
         Dim str1 As String
-        Dim fileName1 As String = Application.StartupPath & ".\Settings\licence.txt"
+        Dim fileName1 As String = Application.StartupPath & "\Settings\licence.txt"
         sr1 = File.OpenText(fileName1)
         While sr1.Peek() <> -1
             str1 = sr1.ReadLine
@@ -81,7 +82,7 @@ Public Class welcome
                 My.Computer.FileSystem.WriteAllText(fileName1, My.Computer.FileSystem.ReadAllText(fileName1).Replace("LICENCED VERSION", "FREE TRIAL"), False)
             Else
 
-                Using WriteText As StreamWriter = New StreamWriter(Application.StartupPath & ".\Settings\licence.txt", True)
+                Using WriteText As StreamWriter = New StreamWriter(Application.StartupPath & "\Settings\licence.txt", True)
                     WriteText.WriteLine("FREE TRIAL")
                 End Using
             End If
@@ -101,7 +102,7 @@ Public Class welcome
         Dim s As String
         Dim sr1 As System.IO.StreamReader
         Dim str1 As String
-        Dim fileName1 As String = Application.StartupPath & ".\Settings\licence.txt"
+        Dim fileName1 As String = Application.StartupPath & "\Settings\licence.txt"
 
         sr1 = File.OpenText(fileName1)
         While sr1.Peek() <> -1
@@ -110,6 +111,7 @@ Public Class welcome
                 fnd = True
             ElseIf str1.Contains("KEY") Then
                 kfnd = True
+                key = str1.Replace("KEY=", "")
             Else
                 fnd = False
             End If
@@ -139,7 +141,7 @@ Public Class welcome
         End If
 
         If done = True Then
-            Dim fileName As String = Application.StartupPath & ".\Settings\licence.txt"
+            Dim fileName As String = Application.StartupPath & "\Settings\licence.txt"
             Dim str As String
             If fnd = True Then
 
@@ -158,7 +160,7 @@ Public Class welcome
                 If kfnd = True Then
                     My.Computer.FileSystem.WriteAllText(fileName, My.Computer.FileSystem.ReadAllText(fileName).Replace(key, serialNo), False)
                 Else
-                    Using WriteText As StreamWriter = New StreamWriter(Application.StartupPath & ".\Settings\licence.txt", True)
+                    Using WriteText As StreamWriter = New StreamWriter(Application.StartupPath & "\Settings\licence.txt", True)
                         WriteText.WriteLine("LICENCED VERSION")
                         WriteText.WriteLine("KEY=" & serialNo)
                     End Using
@@ -197,7 +199,7 @@ Public Class welcome
         Label3.Font = New Font(Label1.Font, FontStyle.Bold)
         Dim sr As System.IO.StreamReader
         Dim str As String
-        Dim fileName As String = Application.StartupPath & ".\Settings\wizard.txt"
+        Dim fileName As String = Application.StartupPath & "\Settings\wizard.txt"
         sr = File.OpenText(fileName)
         While sr.Peek() <> -1
             str = sr.ReadLine

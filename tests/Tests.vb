@@ -37,6 +37,27 @@ Module Tests
         Return Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = name AndAlso f.Visible)
     End Function
 
+    ' Answers the modal dialogs that a click opens, as a user would: types the key into the
+    ' InputBox, and keeps the text of the MessageBox that follows.
+    Sub Answer(key As String)
+        message = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                        t.Stop()
+                        f.Close()
+                    ElseIf f.Visible AndAlso f.Controls.OfType(Of TextBox).Any() Then
+                        f.Controls.OfType(Of TextBox).First().Text = key
+                        f.AcceptButton.PerformClick()
+                    End If
+                Next
+            End Sub
+        t.Start()
+    End Sub
+
     Function Buttons(w As welcome) As String
         Return String.Join(",", From b In {"Button1", "Button2", "Button3", "Button4"} Where w.Controls(b).Visible)
     End Function
@@ -66,6 +87,16 @@ Module Tests
         Click(Application.OpenForms("wizard"), "Button1")
         Check("Wizard Finish", Shown("Form1") AndAlso Not Shown("wizard"))
 
+        w = Start("")
+        Answer("TESTKEY")
+        Click(w, "Button3")
+        Check("Register", message = "Your Licence has been Expired!!!!" AndAlso File.ReadAllText(Environment.GetEnvironmentVariable("LICENCE_LOG")).Contains("/priv/TESTKEY" & vbLf) AndAlso
+              File.ReadAllText(settings & "licence.txt") = "" AndAlso Not Shown("Form1"))
+        Answer("")
+        Click(w, "Button3")
+        Check("Register with no key", message = "You have given a Invalid Licence Key!!!")
+
+        Application.Exit()
         Console.WriteLine(passed & " passed, " & failed & " failed")
         Environment.Exit(If(failed = 0, 0, 1))
     End Sub
